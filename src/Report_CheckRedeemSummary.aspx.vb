@@ -155,12 +155,12 @@ Partial Class Reports_Report_CheckRedeemSummary
         DT = objDDL.Day
         If DT.Count > 0 Then
             For i As Integer = 0 To DT.Count - 1
-                Dim YearItem As New ListItem
-                YearItem.Text = DT(i).Text
-                YearItem.Value = DT(i).Value
-                Rdo1_DdlDay.Items.Add(YearItem)
-                Rdo3e_DdlDay.Items.Add(YearItem)
-                Rdo3s_DdlDay.Items.Add(YearItem)
+                Dim DayItem As New ListItem
+                DayItem.Text = DT(i).Text
+                DayItem.Value = DT(i).Value
+                Rdo1_DdlDay.Items.Add(DayItem)
+                Rdo3e_DdlDay.Items.Add(DayItem)
+                Rdo3s_DdlDay.Items.Add(DayItem)
             Next
         End If
 
