@@ -19,7 +19,7 @@ Partial Class Reports_Report_CheckRedeemSummary
         ' The button disables itself in the browser to block a second click, and a disabled button
         ' is not posted with the form, so the postback script is called explicitly to still raise
         ' BtnShowReport_Click.
-        BtnShowReport.Attributes("onclick") = "this.disabled=true; " & GetPostBackEventReference(BtnShowReport).ToString
+        BtnShowReport.Attributes("onclick") = "this.disabled=true; " & GetPostBackEventReference(BtnShowReport)
         If Not Page.IsPostBack Then
             ShowShop()
             ShowYear()
@@ -46,8 +46,7 @@ Partial Class Reports_Report_CheckRedeemSummary
 
     End Sub
     Sub ShowShop()
-        Dim DT As New DataTable
-        DT = objInfo.ShopInfo(objDB, objCnn)
+        Dim DT As DataTable = objInfo.ShopInfo(objDB, objCnn)
 
         DdlProductLevel.DataTextField = "ProductLevelName"
         DdlProductLevel.DataValueField = "ProductLevelID"
