@@ -67,7 +67,7 @@ Partial Class Reports_Report_CheckRedeemSummary
             Dim vDate1_where As Date = vDate1.AddMonths(1)
             ' Example: February 2024 gives 1 Feb, plus one month is 1 Mar, minus one day is 29
             ' Feb, so 29.
-            Dim vDateLastDayOfMonth As Integer = vDate1_where.AddDays(-1).Day 'get last day of mouth
+            Dim vDateLastDayOfMonth As Integer = vDate1_where.AddDays(-1).Day 'get last day of month
             ' The day list does not depend on the month, so a day that does not exist, such as 31
             ' in February, ends here without changing the report already shown.
             If Rdo1_DdlDay.SelectedValue <= vDateLastDayOfMonth Then
@@ -90,10 +90,10 @@ Partial Class Reports_Report_CheckRedeemSummary
         ElseIf Rdo3.Checked = True Then
             Dim vDate3start As New Date(CInt(Rdo3s_DdlYear.SelectedValue), CInt(Rdo3s_DdlMonth.SelectedValue), 1)
             Dim vDate3Start_where As Date = vDate3start.AddMonths(1)
-            Dim vDateLastDayOfMonthStart As Integer = vDate3Start_where.AddDays(-1).Day 'get last day of mouth
+            Dim vDateLastDayOfMonthStart As Integer = vDate3Start_where.AddDays(-1).Day 'get last day of month
             Dim vDate3End As New Date(CInt(Rdo3e_DdlYear.SelectedValue), CInt(Rdo3e_DdlMonth.SelectedValue), 1)
             Dim vDate3End_where As Date = vDate3End.AddMonths(1)
-            Dim vDateLastDayOfMonthEnd As Integer = vDate3End_where.AddDays(-1).Day 'get last day of mouth
+            Dim vDateLastDayOfMonthEnd As Integer = vDate3End_where.AddDays(-1).Day 'get last day of month
             ' Both ends must be real dates; otherwise nothing is shown.
             If Rdo3s_DdlDay.SelectedValue <= vDateLastDayOfMonthStart And Rdo3e_DdlDay.SelectedValue <= vDateLastDayOfMonthEnd Then
                 Dim vDate3Start_d As New Date(CInt(Rdo3s_DdlYear.SelectedValue), CInt(Rdo3s_DdlMonth.SelectedValue), CInt(Rdo3s_DdlDay.SelectedValue))
